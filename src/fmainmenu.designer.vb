@@ -147,7 +147,6 @@ Partial Class fmainmenu
         Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         IsMdiContainer = True
         MainMenuStrip = MenuStrip1
-        MdiChildrenMinimizedAnchorBottom = False
         MinimizeBox = False
         Name = "fmainmenu"
         Text = "Elbetro Timbang"

@@ -176,14 +176,14 @@ Public Class fmainmenu
             "HARDWARE\DESCRIPTION\System\CentralProcessor\0")
 
             If reg IsNot Nothing Then
-                ' Any failure returns "", so the hash becomes the MD5 of an empty string, not an
-                ' error.
+                ' Without ProcessorNameString the fingerprint falls back to the processor count,
+                ' the same value that flisensi and fAktivasilagi store and sign.
                 Return reg.GetValue("ProcessorNameString").ToString.Trim
             End If
         Catch
         End Try
 
-        Return ""
+        Return Environment.ProcessorCount.ToString()
     End Function
 
     Public Function GetMachineID() As String
@@ -326,7 +326,7 @@ Public Class fmainmenu
     End Sub
 
     Private Sub EditOperatorToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EditOperatorToolStripMenuItem.Click
-        fEditTimbangOperator.Show()
+        fEditTimbangAdmin.Show()
     End Sub
 
     Private Sub HapusDataToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HapusDataToolStripMenuItem.Click
