@@ -106,6 +106,8 @@ Public Class fTimbang
         For Each ctrl As Control In Panel1.Controls
             If TypeOf ctrl Is TextBox Then ctrl.Enabled = False
         Next
+        ' With every box off the form itself takes the keys (F2, F6, F10).
+        Me.Focus()
     End Sub
 
     Private Sub KosongkanTextbox()
@@ -405,6 +407,7 @@ Public Class fTimbang
                 cmd.ExecuteNonQuery()
             End Using
             MsgBox("Timbang pertama berhasil disimpan", MsgBoxStyle.Information)
+            DisableAllTextbox()
             initium = True
         Catch ex As Exception
             MsgBox("Gagal simpan: " & ex.Message, MsgBoxStyle.Critical)
@@ -428,6 +431,7 @@ Public Class fTimbang
                 cmd.ExecuteNonQuery()
             End Using
             MsgBox("Timbang kedua berhasil disimpan", MsgBoxStyle.Information)
+            DisableAllTextbox()
             initium = True
         Catch ex As Exception
             MsgBox("Gagal simpan: " & ex.Message, MsgBoxStyle.Critical)
