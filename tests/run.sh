@@ -7,7 +7,7 @@ cd "$(dirname "$0")/.." && akar=$PWD
 dotnet build tests/DalbeLio.Tests -v q -nologo || exit 1
 kerja=$(mktemp -d)
 export INDIKATOR_PORT=$kerja/ttyIndikator INDIKATOR_BERAT=$kerja/berat
-echo 0 > "$INDIKATOR_BERAT"
+echo 0 > "$INDIKATOR_BERAT"; mkdir -p "$kerja/Desktop"
 python3 stubs/indikator.py "$INDIKATOR_PORT" "$INDIKATOR_BERAT" & stub=$!
 for i in $(seq 100); do [ -e "$INDIKATOR_PORT" ] && break; sleep 0.1; done
 cd tests/DalbeLio.Tests/bin/Debug/net48
