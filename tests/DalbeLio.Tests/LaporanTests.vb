@@ -1,4 +1,3 @@
-Imports System.Drawing
 Imports System.Drawing.Printing
 Imports System.Reflection
 
@@ -58,19 +57,10 @@ Public Class LaporanTests
                      Dim f = LaporanTerisi()
                      Dim tipe = GetType(flaporan)
                      Dim pd = CType(tipe.GetProperty("pd", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), PrintDocument)
-                     ' Mono prints only to an installed printer, so the pages are drawn as a preview
-                     ' would draw them: on a page-sized bitmap, page after page.
-                     Dim onPrintPage = GetType(PrintDocument).GetMethod("OnPrintPage", BindingFlags.Instance Or BindingFlags.NonPublic)
-                     Dim halaman = 0
-                     Using gambar As New Bitmap(1300, 850), g = Graphics.FromImage(gambar)
-                         Dim e As PrintPageEventArgs
-                         Do
-                             e = New PrintPageEventArgs(g, New Rectangle(50, 50, 1200, 750), New Rectangle(0, 0, 1300, 850), Nothing)
-                             onPrintPage.Invoke(pd, {e})
-                             halaman += 1
-                         Loop While e.HasMorePages AndAlso halaman < 20
-                     End Using
-                     Assert.Equal(1, halaman)
+                     Dim pratinjau As New PreviewPrintController()
+                     pd.PrintController = pratinjau
+                     pd.Print()
+                     Assert.Single(pratinjau.GetPreviewPageInfo())
                      Assert.Empty(Pesan)
                      For Each nama In {"grandTotal", "grandBruto", "subTotal"}
                          Assert.Equal(0.0, tipe.GetField(nama, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f))
