@@ -149,6 +149,8 @@ Public Class Dataoperator
                 MsgBox("Kode tidak boleh kosong")
                 Exit Sub
             End If
+            ' The login reads the code and password in capitals.
+            txtKodeopr.Text = txtKodeopr.Text.ToUpper()
 
             ' cek di datatable
             For i = 0 To dt.Rows.Count - 1
@@ -218,7 +220,7 @@ Public Class Dataoperator
 
                 cmd.Parameters.AddWithValue("@kode", txtKodeopr.Text)
                 cmd.Parameters.AddWithValue("@nama", txtNamaopr.Text)
-                cmd.Parameters.AddWithValue("@pass", HashText(txtPassopr.Text))
+                cmd.Parameters.AddWithValue("@pass", HashText(txtPassopr.Text.ToUpper()))
                 cmd.Parameters.AddWithValue("@level", HashText(txtLevelopr.Text))
 
                 cmd.ExecuteNonQuery()

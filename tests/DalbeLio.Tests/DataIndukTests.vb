@@ -47,9 +47,9 @@ Public Class DataIndukTests
                      Dim f As New Dataoperator()
                      f.Show()
                      f.TambahToolStripMenuItem.PerformClick()
-                     Isi(f.txtKodeopr, "ADM")
+                     Isi(f.txtKodeopr, "adm")
                      Isi(f.txtNamaopr, "budi")
-                     Isi(f.txtPassopr, "RAHASIA")
+                     Isi(f.txtPassopr, "rahasia")
                      Isi(f.txtLevelopr, "5")
                      Assert.Equal({"Level hanya boleh 1 atau 9"}, Pesan)
                      Assert.Equal(0L, Sql("SELECT COUNT(*) FROM TblOperator"))
@@ -57,6 +57,13 @@ Public Class DataIndukTests
                      Assert.Equal("BUDI", Sql("SELECT fNamaopr FROM TblOperator WHERE fKodeopr='ADM'"))
                      Assert.Equal(f.HashText("RAHASIA"), Sql("SELECT fPassopr FROM TblOperator"))
                      Assert.Equal(f.HashText("9"), Sql("SELECT fLevelopr FROM TblOperator"))
+                     ' The new operator logs in with what was typed.
+                     Dim menu As New fmainmenu()
+                     Dim login As New flogin With {.frmMenu = menu}
+                     login.Show()
+                     Isi(login.txtkodelog, "adm")
+                     Isi(login.txtPasslog, "rahasia")
+                     Assert.Equal("Login berhasil", Pesan.Last())
 
                      Sql("INSERT INTO TblOperator VALUES ('OPR','WATI','x','y')")
                      f.CariToolStripMenuItem.PerformClick()
