@@ -36,8 +36,6 @@ Public Class fTimbang
 
         ' Aktifkan keyboard shortcut
         Me.KeyPreview = True
-        DataGridbrgtim.Visible = False
-        DataGridStatusTim.Visible = False
         DisableAllTextbox()
 
         If timbangManual Then
