@@ -817,7 +817,10 @@ Public Class fEditTimbangAdmin
                     Else
                         ' Tampilkan data lama
                         Call TampilData()
+                        initium = True
                     End If
+                    Me.ActiveControl = Nothing
+                    Me.Focus()
                 End If
             Catch ex As Exception
                 MsgBox("Gagal ambil status: " & ex.Message)
