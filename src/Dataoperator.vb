@@ -36,6 +36,12 @@ Public Class Dataoperator
             If dt.Rows.Count > 0 Then
                 posisi = 0 ' mulai dari data pertama saat form dibuka
                 TampilData()
+            Else
+                ' Setelah data terakhir dihapus
+                txtKodeopr.Text = ""
+                txtNamaopr.Text = ""
+                txtPassopr.Text = ""
+                txtLevelopr.Text = ""
             End If
 
         Catch ex As Exception

@@ -90,7 +90,9 @@ Public Class FormatHelper
             Exit Sub
         End If
 
-        Dim raw As String = value.ToString().Replace(",", "")
+        ' InvariantCulture keeps a number's decimal point, which a comma culture would turn into
+        ' the comma that is stripped here as a thousands separator.
+        Dim raw As String = Convert.ToString(value, Globalization.CultureInfo.InvariantCulture).Replace(",", "")
 
         Dim parts As String() = raw.Split("."c)
         Dim intPart As String = parts(0)
@@ -98,7 +100,8 @@ Public Class FormatHelper
 
         Dim n As Long
         If Long.TryParse(intPart, n) Then
-            lbl.Text = n.ToString("#,##0", Globalization.CultureInfo.InvariantCulture) & decPart
+            ' "-0" parses as 0, so the sign of a value between -1 and 0 is put back.
+            lbl.Text = If(n = 0 AndAlso intPart.StartsWith("-"), "-", "") & n.ToString("#,##0", Globalization.CultureInfo.InvariantCulture) & decPart
         Else
             ' Shows the value with commas removed, unformatted.
             lbl.Text = raw

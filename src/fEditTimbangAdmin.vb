@@ -493,7 +493,7 @@ Public Class fEditTimbangAdmin
                         DataGridStatusTim.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
                         DataGridStatusTim.Columns(0).HeaderText = "Status Barang"
                         DataGridStatusTim.Columns(0).Width = 250
-                        DataGridbrgtim.Size = New Size(300, 150)
+                        DataGridStatusTim.Size = New Size(300, 150)
                     End Using
                 Catch ex As Exception
                     MsgBox("Gagal load status: " & ex.Message)

@@ -92,7 +92,7 @@ Public Class fIndikator
         txtStopBits.Text = "1"
         txtSplitChar.Text = ","
         txtStarPos.Text = "1"
-        txtLength.Text = "5"
+        txtLength.Text = "6"
     End Sub
 
     Public Sub SemuaTextBoxOff()

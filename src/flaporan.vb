@@ -146,13 +146,15 @@ Public Class flaporan
         "SELECT fKodeBrg, fNamaBrg FROM TblBarang", conn)
         Dim dt As New DataTable
         da.Fill(dt)
+        ' Without the blank new row, Enter can only pick a stored row.
+        dg.AllowUserToAddRows = False
         dg.DataSource = dt
     End Sub
 
     Private Sub DGBarang1_KeyDown(sender As Object,
                               e As KeyEventArgs) Handles DGBarang1.KeyDown
 
-        If e.KeyCode = Keys.Enter Then
+        If e.KeyCode = Keys.Enter AndAlso DGBarang1.CurrentRow IsNot Nothing Then
             ' CurrentRow is read from the list loaded by LoadBarang, and the code goes to the
             ' hidden field that the goods range filter uses.
             tKodeBarang1.Text = DGBarang1.CurrentRow.Cells("fKodeBrg").Value.ToString()
@@ -171,7 +173,7 @@ Public Class flaporan
     Private Sub DGBarang2_KeyDown(sender As Object,
                               e As KeyEventArgs) Handles DGBarang2.KeyDown
 
-        If e.KeyCode = Keys.Enter Then
+        If e.KeyCode = Keys.Enter AndAlso DGBarang2.CurrentRow IsNot Nothing Then
             tKodeBarang2.Text = DGBarang2.CurrentRow.Cells("fKodeBrg").Value.ToString()
             tBarang2.Text = DGBarang2.CurrentRow.Cells("fNamaBrg").Value.ToString()
             DGBarang2.Visible = False
@@ -191,6 +193,8 @@ Public Class flaporan
         "SELECT fStatus FROM TblStatus", conn)
         Dim dt As New DataTable
         da.Fill(dt)
+        ' Without the blank new row, Enter can only pick a stored row.
+        dg.AllowUserToAddRows = False
         dg.DataSource = dt
     End Sub
 
@@ -223,7 +227,9 @@ Public Class flaporan
         btnCetak.Focus()
     End Sub
 
-    Public Sub LoadLaporan()
+    ''' <summary>False when the query fails, so neither preview nor export runs on its table.</summary>
+    Public Function LoadLaporan() As Boolean
+        Dim berhasil As Boolean = True
         Try
             ' Rows whose second weighing is zero are left out of every report.
             Dim sql As String = "SELECT * FROM TblTimbang WHERE fBeratTim2 <> 0 "
@@ -302,17 +308,23 @@ Public Class flaporan
 
         Catch ex As Exception
             MsgBox("Terjadi kesalahan SQL: " & ex.Message, vbCritical)
+            berhasil = False
         End Try
         ' These steps run after success, no data and error alike. They return the form to the
         ' first entry step and hide the buttons until the status chain is completed again.
         dTgl1.Enabled = True
         btnCetak.Visible = False
         btnExport.Visible = False
-    End Sub
+        Return berhasil
+    End Function
 
     Public Sub PreviewLaporan()
-        ' Restart from the first row so every preview covers the whole table.
+        ' Restart from the first row with fresh totals so every preview covers the whole table,
+        ' also after a print that stopped before its last page.
         mRow = 0
+        noUrut = 1
+        lastGroup = ""
+        ResetTotals()
         ' Paper size is given in hundredths of an inch, so this sheet is 8.5 by 13 inches before
         ' it is turned to landscape.
         Dim customPaper = New Printing.PaperSize("F4", 850, 1300)
@@ -492,9 +504,9 @@ Public Class flaporan
         ' Cetak Grand Total Keseluruhan
         CetakGrandTotal(g, y, left, right, fontSub, xBru, xNet, xTot)
 
-        ' The state is reset only after the last page. Printing from the preview dialog runs the
-        ' document again from the first page, and without this reset it would start at the end of
-        ' the table with doubled totals.
+        ' The state is reset after the last page, as well as when a preview starts. Printing from the
+        ' preview dialog runs the document again from the first page, and without this reset it
+        ' would start at the end of the table with doubled totals.
         e.HasMorePages = False
         mRow = 0
         noUrut = 1
@@ -549,6 +561,7 @@ Public Class flaporan
         DrawRightAlign(g, Format(grandTotal, "#,##0"), font, xTot, y)
         y += 15
         g.DrawLine(penTebal, left, y, right, y)
+        penTebal.Dispose()
     End Sub
 
     Private Sub ResetTotals()
@@ -660,12 +673,10 @@ Public Class flaporan
     End Sub
 
     Private Sub btnCetak_Click(sender As Object, e As EventArgs) Handles btnCetak.Click
-        LoadLaporan()
-        PreviewLaporan()
+        If LoadLaporan() Then PreviewLaporan()
     End Sub
 
     Private Sub btnExport_Click(sender As Object, e As EventArgs) Handles btnExport.Click
-        LoadLaporan()
-        ExportExcel()
+        If LoadLaporan() Then ExportExcel()
     End Sub
 End Class

@@ -123,14 +123,17 @@ Public Class flogin
         End If
 
         conn = New SQLiteConnection("Data Source=" & dbpath)
+        Dim reader As SQLiteDataReader = Nothing
 
         Try
             conn.Open()
 
             ' Cek apakah tabel Operator kosong
             Dim cekTabel As String = "SELECT COUNT(*) FROM TblOperator"
-            Dim cekCmd As New SQLiteCommand(cekTabel, conn)
-            Dim jumlahOperator As Integer = Convert.ToInt32(cekCmd.ExecuteScalar())
+            Dim jumlahOperator As Integer
+            Using cekCmd As New SQLiteCommand(cekTabel, conn)
+                jumlahOperator = Convert.ToInt32(cekCmd.ExecuteScalar())
+            End Using
 
             If jumlahOperator = 0 Then
                 ' Mode darurat aktif
@@ -153,7 +156,7 @@ Public Class flogin
             cmd = New SQLiteCommand(sql, conn)
             cmd.Parameters.AddWithValue("@kode", txtkodelog.Text)
 
-            Dim reader As SQLiteDataReader = cmd.ExecuteReader()
+            reader = cmd.ExecuteReader()
 
             If reader.Read() Then
                 frmMenu.VNamaoprtim = reader("fNamaopr").ToString()
@@ -204,11 +207,12 @@ Public Class flogin
                 txtkodelog.Focus()
             End If
 
-            reader.Close()
-
         Catch ex As Exception
             MsgBox("Error login: " & ex.Message)
         Finally
+            ' Also on an error while the operator row is read.
+            If reader IsNot Nothing Then reader.Close()
+            If cmd IsNot Nothing Then cmd.Dispose()
             conn.Close()
         End Try
     End Sub

@@ -27,6 +27,16 @@ Public Class FormatHelperTests
     End Sub
 
     <Fact>
+    Public Sub LabelBerat_DesimalDenganKomaBudaya()
+        Jalankan(Sub()
+                     ' Under id-ID a Decimal's own text is "1234,5".
+                     Dim l As New Label
+                     FormatHelper.ApplyCurrencyToLabel(l, 1234.5D)
+                     Assert.Equal("1,234.5", l.Text)
+                 End Sub)
+    End Sub
+
+    <Fact>
     Public Sub HanyaAngkaDanSatuTitik()
         Jalankan(Sub()
                      Dim t As New TextBox With {.Text = "12"}

@@ -52,6 +52,20 @@ Public Class LaporanTests
     End Sub
 
     <Fact>
+    Public Sub PilihBarang_BarisTerakhirGrid()
+        Jalankan(Sub()
+                     Sql("INSERT INTO TblBarang VALUES ('B01','SAWIT'), ('B02','KARET')")
+                     Dim f As New flaporan()
+                     f.Show()
+                     Isi(f.tPengirim2, "c")
+                     ' Down to the grid's last row, then Enter.
+                     f.DGBarang1.CurrentCell = f.DGBarang1.Rows(f.DGBarang1.Rows.Count - 1).Cells(0)
+                     Tekan(f.DGBarang1, Keys.Enter)
+                     Assert.Equal("B02", f.tKodeBarang1.Text)
+                 End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Cetak_DuaKelompokBarang_TotalDiresetSetelahHalamanTerakhir()
         Jalankan(Sub()
                      Dim f = LaporanTerisi()
