@@ -5,13 +5,13 @@ Imports System.Data.SQLite
 Public Class fEditTimbangAdmin
     Private conn As SQLiteConnection
 
-    Public initium As Boolean
+    Public modeAwal As Boolean
 
     Private currentNomor As Integer = 0
     Private ReadOnly dbpath As String = IO.Path.Combine(Application.StartupPath, "dbtimbang.sqlite")
 
     Private Sub fEditTimbangOperator_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        initium = True
+        modeAwal = True
         Try
             conn = New SQLiteConnection("Data Source=" & dbpath)
             conn.Open()
@@ -301,7 +301,7 @@ Public Class fEditTimbangAdmin
                         Exit Sub
                     Else
                         ' Ada data
-                        initium = False
+                        modeAwal = False
                         ' Editing is a fixed chain in which each Enter disables the current box
                         ' and enables the next. The order is plate, goods grid, sender, driver,
                         ' status grid, unloading rate, price per kg, refaksi, ampera, first date
@@ -315,21 +315,21 @@ Public Class fEditTimbangAdmin
                 MsgBox("Gagal cek data: " & ex.Message)
             End Try
         ElseIf e.KeyCode = Keys.F5 Then
-            If Not initium Then
+            If Not modeAwal Then
                 Exit Sub
             Else
                 Exit Sub
             End If
 
         ElseIf e.KeyCode = Keys.F6 Then
-            If initium Then
+            If modeAwal Then
                 tCariKodeTim.Enabled = True
                 tCariKodeTim.Focus()
                 Exit Sub
             End If
 
         ElseIf e.KeyCode = Keys.F10 Then
-            If initium Then
+            If modeAwal Then
                 Me.Close()
             Else
                 Exit Sub
@@ -339,7 +339,7 @@ Public Class fEditTimbangAdmin
             Call Batal()
             ' Escape works at any step of the edit. Nothing is written before UpdateData, so the
             ' reload in Batal discards every typed change.
-            initium = True
+            modeAwal = True
         ElseIf e.KeyCode = Keys.Divide Then
             Exit Sub
         ElseIf e.KeyCode = Keys.Multiply Then
@@ -351,25 +351,25 @@ Public Class fEditTimbangAdmin
         ElseIf e.KeyCode = Keys.Up Then
             ' Up moves to the next lower fNomorTim through DataNext, and Down moves to the next
             ' higher one through DataPrev.
-            If initium Then
+            If modeAwal Then
                 DataNext()
             Else
                 Exit Sub
             End If
         ElseIf e.KeyCode = Keys.Down Then
-            If initium Then
+            If modeAwal Then
                 DataPrev()
             Else
                 Exit Sub
             End If
         ElseIf e.KeyCode = Keys.Home Then ' Home
-            If initium Then
+            If modeAwal Then
                 DataFirst()
             Else
                 Exit Sub
             End If
         ElseIf e.KeyCode = Keys.End Then ' End
-            If initium Then
+            If modeAwal Then
                 DataLast()
             Else
                 Exit Sub
@@ -600,7 +600,7 @@ Public Class fEditTimbangAdmin
             MsgBox("Data Berhasil Diperbarui", MsgBoxStyle.Information)
             ' Returns to browse mode. Every edit box was disabled as its step passed, so none is
             ' left enabled, and LoadDataTimbang rebinds DataGridbrgtim to TblTimbang.
-            initium = True
+            modeAwal = True
 
             ' Refresh tampilan
             LoadDataTimbang()
@@ -817,7 +817,7 @@ Public Class fEditTimbangAdmin
                     Else
                         ' Tampilkan data lama
                         Call TampilData()
-                        initium = True
+                        modeAwal = True
                     End If
                     Me.ActiveControl = Nothing
                     Me.Focus()

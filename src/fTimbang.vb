@@ -10,7 +10,7 @@ Imports System.Data.SQLite
 Public Class fTimbang
     Private conn As SQLiteConnection
 
-    Public initium As Boolean
+    Public modeAwal As Boolean
     ' True in Manual: the indicator is not opened and the weights are typed.
     Protected timbangManual As Boolean = False
 
@@ -25,7 +25,7 @@ Public Class fTimbang
     Private ReadOnly dbpath As String = IO.Path.Combine(Application.StartupPath, "dbtimbang.sqlite")
 
     Private Sub fTimbang_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        initium = True
+        modeAwal = True
         Try
             conn = New SQLiteConnection("Data Source=" & dbpath)
             conn.Open()
@@ -116,12 +116,12 @@ Public Class fTimbang
 
     Private Sub fTimbang_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.F2 Then
-            If Not initium Then Exit Sub
+            If Not modeAwal Then Exit Sub
             Try
                 ' Timbang pertama: a new number after the highest one.
                 Using cmd As New SQLiteCommand("SELECT IFNULL(MAX(fNomorTim),0)+1 FROM TblTimbang", conn)
                     Dim nomor As Integer = Convert.ToInt32(cmd.ExecuteScalar())
-                    initium = False
+                    modeAwal = False
                     KosongkanTextbox()
                     tNomorTim.Text = nomor.ToString().PadLeft(7, "0"c)
                     tNopolTim.Enabled = True
@@ -131,14 +131,14 @@ Public Class fTimbang
                 MsgBox("Gagal ambil nomor: " & ex.Message)
             End Try
         ElseIf e.KeyCode = Keys.F6 Then
-            If initium Then
+            If modeAwal Then
                 ' Timbang kedua: the number of an open row.
-                initium = False
+                modeAwal = False
                 tCariKodeTim.Enabled = True
                 tCariKodeTim.Focus()
             End If
         ElseIf e.KeyCode = Keys.F10 Then
-            If initium Then Me.Close()
+            If modeAwal Then Me.Close()
         ElseIf e.KeyCode = Keys.Escape Then
             Call Batal()
         End If
@@ -149,7 +149,7 @@ Public Class fTimbang
         DataGridStatusTim.Visible = False
         DisableAllTextbox()
         KosongkanTextbox()
-        initium = True
+        modeAwal = True
     End Sub
 
     Private Sub Global_KeyPress(sender As Object, e As KeyPressEventArgs) Handles _
@@ -406,7 +406,7 @@ Public Class fTimbang
             End Using
             MsgBox("Timbang pertama berhasil disimpan", MsgBoxStyle.Information)
             DisableAllTextbox()
-            initium = True
+            modeAwal = True
         Catch ex As Exception
             MsgBox("Gagal simpan: " & ex.Message, MsgBoxStyle.Critical)
         End Try
@@ -430,7 +430,7 @@ Public Class fTimbang
             End Using
             MsgBox("Timbang kedua berhasil disimpan", MsgBoxStyle.Information)
             DisableAllTextbox()
-            initium = True
+            modeAwal = True
         Catch ex As Exception
             MsgBox("Gagal simpan: " & ex.Message, MsgBoxStyle.Critical)
         End Try
