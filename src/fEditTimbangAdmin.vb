@@ -10,7 +10,7 @@ Public Class fEditTimbangAdmin
     Private currentNomor As Integer = 0
     Private ReadOnly dbpath As String = IO.Path.Combine(Application.StartupPath, "dbtimbang.sqlite")
 
-    Private Sub fEditTimbangOperator_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub fEditTimbangAdmin_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         modeAwal = True
         Try
             conn = New SQLiteConnection("Data Source=" & dbpath)
@@ -286,7 +286,7 @@ Public Class fEditTimbangAdmin
         Call perhitungan()
     End Sub
 
-    Private Sub fEditTimbangOperator_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub fEditTimbangAdmin_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         ' Cek data
         If e.KeyCode = Keys.F2 Then
             Try
