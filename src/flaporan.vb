@@ -614,7 +614,7 @@ Public Class flaporan
                     ' matching headers: subB in column 8 (BRUTO), subN in column 11 (NETTO) and
                     ' subT in column 16 (TOTAL). Adding a header means recounting these separators
                     ' here and in the two lines after the loop.
-                    sb.AppendLine($"{""}{sep}TOTAL {lastGroup.ToUpper()}{sep}{sep}{sep}{sep}{sep}{sep}{subB}{sep}{sep}{sep}{subN}{sep}{sep}{sep}{sep}{sep}{subT}")
+                    sb.AppendLine($"{sep}TOTAL {lastGroup.ToUpper()}{sep}{sep}{sep}{sep}{sep}{sep}{subB}{sep}{sep}{sep}{subN}{sep}{sep}{sep}{sep}{sep}{subT}")
                     sb.AppendLine()
                     noUrut = 1
                     subB = 0 : subN = 0 : subT = 0
@@ -661,9 +661,9 @@ Public Class flaporan
 
             ' The last group's total is written after the loop because no later group change
             ' triggers it. With no rows it is written with an empty name and zeros.
-            sb.AppendLine($"{""}{sep}TOTAL {lastGroup.ToUpper()}{sep}{sep}{sep}{sep}{sep}{sep}{subB}{sep}{sep}{sep}{subN}{sep}{sep}{sep}{sep}{sep}{subT}")
+            sb.AppendLine($"{sep}TOTAL {lastGroup.ToUpper()}{sep}{sep}{sep}{sep}{sep}{sep}{subB}{sep}{sep}{sep}{subN}{sep}{sep}{sep}{sep}{sep}{subT}")
             sb.AppendLine()
-            sb.AppendLine($"{""}{sep}GRAND TOTAL KESELURUHAN{sep}{sep}{sep}{sep}{sep}{sep}{grandB}{sep}{sep}{sep}{grandN}{sep}{sep}{sep}{sep}{sep}{grandT}")
+            sb.AppendLine($"{sep}GRAND TOTAL KESELURUHAN{sep}{sep}{sep}{sep}{sep}{sep}{grandB}{sep}{sep}{sep}{grandN}{sep}{sep}{sep}{sep}{sep}{grandT}")
 
             File.WriteAllText(path, sb.ToString())
             MessageBox.Show("Export Berhasil ke Desktop!")
