@@ -72,8 +72,8 @@ Public Class fmainmenu
         f.ShowDialog()
     End Sub
     Private Sub LoginToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LoginToolStripMenuItem.Click
-        Dim frmmenu = New flogin With {.frmMenu = Me}
-        frmmenu.ShowDialog()
+        Dim frmLogin = New flogin With {.frmMenu = Me}
+        frmLogin.ShowDialog()
     End Sub
     Public Function CekHardware() As Integer
 
