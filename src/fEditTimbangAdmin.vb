@@ -552,7 +552,7 @@ Public Class fEditTimbangAdmin
                             "fCst=@Cst " &
                         "WHERE fNomorTim = @nomor"
 
-            ' 1. Konversi format display (dd:mm:yyyy) kembali ke ISO (yyyy-MM-dd) untuk database
+            ' Konversi format display (dd:mm:yyyy) kembali ke ISO (yyyy-MM-dd) untuk database
             Dim t1 As Date = Date.ParseExact(tTanggalTim1.Text, "dd:MM:yyyy", System.Globalization.CultureInfo.InvariantCulture)
             Dim t2 As Date = Date.ParseExact(tTanggalTim2.Text, "dd:MM:yyyy", System.Globalization.CultureInfo.InvariantCulture)
 

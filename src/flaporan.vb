@@ -630,7 +630,7 @@ Public Class flaporan
                     formattedDate = row("fTanggalTim1").ToString()
                 End Try
 
-                ' TAMBAHAN: Apostrophe untuk memaksa Excel membaca sebagai teks
+                ' Apostrophe untuk memaksa Excel membaca sebagai teks
                 Dim data As New List(Of String) From {
                     noUrut.ToString(),
                     "'" & row("fNomorTim").ToString().PadLeft(7, "0"c),
